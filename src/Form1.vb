@@ -169,6 +169,7 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "\ZenbeFen Chatia")
         Dim w, h As Integer
         w = My.Computer.Screen.Bounds.Width
         h = My.Computer.Screen.Bounds.Height
