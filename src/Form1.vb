@@ -116,9 +116,9 @@ Public Class Form1
                     End Using
                 Catch
                     ' A name greeting is given only when no stored reply matches the text.
-                    If InStr(1, TextBox1.Text, "MY NAME IS") = 1 Or InStr(1, TextBox1.Text, "IM") = 1 Then
-                        TextBox1.Text = Replace(TextBox1.Text.ToUpper, "MY NAME IS ", "")
-                        TextBox1.Text = Replace(TextBox1.Text.ToUpper, "IM ", "")
+                    If InStr(1, TextBox1.Text, "MY NAME IS ") = 1 Or InStr(1, TextBox1.Text, "IM ") = 1 Then
+                        TextBox1.Text = System.Text.RegularExpressions.Regex.Replace(TextBox1.Text.ToUpper, "^MY NAME IS ", "")
+                        TextBox1.Text = System.Text.RegularExpressions.Regex.Replace(TextBox1.Text.ToUpper, "^IM ", "")
                         ListBox1.Items.Add("Chatia: Nice to meet you, " & StrConv(TextBox1.Text, vbProperCase) & "!")
                         message = "Chatia: Nice to meet you, " & StrConv(TextBox1.Text, vbProperCase) & "!"
                     Else

@@ -83,8 +83,9 @@ Public Class Form1Tests
 
     <Fact>
     Sub AGivenNameIsGreetedInProperCase()
-        Assert.Equal("Chatia: Nice to meet you, Bob Smith!", Send("My name is bob smith"))
-        Assert.Equal("Chatia: Nice to meet you, Annie!", Send("I'm annie"))
+        Assert.Equal("Chatia: Nice to meet you, Tim Smith!", Send("My name is tim smith"))
+        Assert.Equal("Chatia: Nice to meet you, Kim Lee!", Send("I'm kim lee"))
+        Assert.Equal("Chatia: I don't know what you said then. Do you know the response?", Send("Imagine that"))
     End Sub
 
     <Fact>
