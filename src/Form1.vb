@@ -142,12 +142,11 @@ Public Class Form1
                 ResponseQuest = 0
             End If
         Else
-            Dim savefile As StreamWriter
             ' Passing False overwrites any existing reply for this key. The text is saved as
             ' typed, with none of the normalization.
-            savefile = My.Computer.FileSystem.OpenTextFileWriter(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "\ZenbeFen Chatia\" & ResponseFile.ToUpper & ".txt", False)
-            savefile.Write(TextBox1.Text)
-            savefile.Close()
+            Using savefile As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "\ZenbeFen Chatia\" & ResponseFile.ToUpper & ".txt", False)
+                savefile.Write(TextBox1.Text)
+            End Using
             ListBox1.Items.Add("Chatia: Thank you. I will remember that response in the future.")
             message = "Thank you. I will remember that response in the future."
             ResponseQuest = 0
