@@ -53,9 +53,9 @@ Public Class Form1
                 ' Lowercases the text and swaps first person to second so the fact is echoed back,
                 ' e.g. "DID YOU KNOW IM TALL" becomes "you're tall".
                 TextBox1.Text = TextBox1.Text.ToLower()
-                TextBox1.Text = Replace(TextBox1.Text, "i ", "you ")
+                TextBox1.Text = System.Text.RegularExpressions.Regex.Replace(TextBox1.Text, "\bi ", "you ")
                 TextBox1.Text = Replace(TextBox1.Text, "whats ", "what's ")
-                TextBox1.Text = Replace(TextBox1.Text, "im ", "you're ")
+                TextBox1.Text = System.Text.RegularExpressions.Regex.Replace(TextBox1.Text, "\bim ", "you're ")
                 TextBox1.Text = Replace(TextBox1.Text, "dont ", "don't ")
                 ListBox1.Items.Add("Chatia: I never knew that " & TextBox1.Text & "!")
                 message = "I never knew that " & TextBox1.Text & "!"
